@@ -83,6 +83,7 @@ Partial Class frmExample
         'Display
         '
         Me.Display.Enabled = True
+        Me.Display.Image = Me.ImageDestination
         Me.Display.Location = New System.Drawing.Point(8, 128)
         Me.Display.Name = "Display"
         Me.Display.OcxState = CType(resources.GetObject("Display.OcxState"), System.Windows.Forms.AxHost.State)
@@ -119,7 +120,10 @@ Partial Class frmExample
         Me.ChildImage.Location = New System.Drawing.Point(496, 232)
         Me.ChildImage.Name = "ChildImage"
         Me.ChildImage.OcxState = CType(resources.GetObject("ChildImage.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.ChildImage.ParentImage = Me.ImageBuffer
         Me.ChildImage.Size = New System.Drawing.Size(32, 32)
+        Me.ChildImage.SizeX = 100
+        Me.ChildImage.SizeY = 100
         Me.ChildImage.TabIndex = 11
         '
         'ImageDestination
@@ -129,6 +133,8 @@ Partial Class frmExample
         Me.ImageDestination.Name = "ImageDestination"
         Me.ImageDestination.OcxState = CType(resources.GetObject("ImageDestination.OcxState"), System.Windows.Forms.AxHost.State)
         Me.ImageDestination.Size = New System.Drawing.Size(32, 32)
+        Me.ImageDestination.SizeX = 256
+        Me.ImageDestination.SizeY = 240
         Me.ImageDestination.TabIndex = 12
         '
         'MASK
