@@ -90,6 +90,7 @@ Public Class frmExampleTests
                     If Box Is Nothing Then Return
                     Closer.Stop()
                     Title = Box.Text
+                    'Mono's message box holds its text in a private field.
                     Message = CStr(Box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box))
                     Box.Close()
                 End Sub
