@@ -57,10 +57,10 @@ Public Class frmExample
             ImageBuffer.Load(BmpImage, True)
 
             'Copy a 256x240 region of the source image.
-            ImageDestination.CopyRegion(ImageBuffer, CType(131072, Matrox.ActiveMIL.ImBandConstants), 0, 0, CType(-1, Matrox.ActiveMIL.ImBandConstants), 0, 0, 256, 240)
+            ImageDestination.CopyRegion(ImageBuffer, Matrox.ActiveMIL.ImBandConstants.imBlue, 0, 0, Matrox.ActiveMIL.ImBandConstants.imAllBands, 0, 0, 256, 240)
 
             'Copy a 100x100 region of the child image.
-            ImageDestination.CopyRegion(ChildImage, CType(-1, Matrox.ActiveMIL.ImBandConstants), 0, 0, CType(-1, Matrox.ActiveMIL.ImBandConstants), 50, 50, 100, 100)
+            ImageDestination.CopyRegion(ChildImage, Matrox.ActiveMIL.ImBandConstants.imAllBands, 0, 0, Matrox.ActiveMIL.ImBandConstants.imAllBands, 50, 50, 100, 100)
 
             'Place the form in the top left corner.
             SetDesktopLocation(0, 0)
