@@ -33,8 +33,8 @@ Public Class frmExampleTests
     Public Sub StartShowsTheDialogAndEnterEndsTheProgram()
         Dim Start As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "MDigAutoFocus.exe") & """") With {.UseShellExecute = False}
         Start.EnvironmentVariables("ACTIVEMIL_IMAGES_PATH") = ImagesFolder(True)
-        'The windows of this process's own forms, which share the title.
         Dim Visible = Function() XDoTool("search --onlyvisible --name ^MDigAutoFocus$").Split(New Char() {ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+        'The windows of this process's own forms, which share the title.
         Dim Others As String() = Visible()
         Using Program As Process = Process.Start(Start)
             Try
